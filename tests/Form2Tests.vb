@@ -107,7 +107,7 @@ Public Class Form2Tests
     Public Sub AnEmptyFolderKeepsSecAndACancelledDialogChangesNothing()
         Dim form = Shown()
         Pick(form, NewFolder(), "Cancel")
-        Assert.Equal({"", "False", "True"}, {form.TextBox1.Text, form.Button2.Visible.ToString(), form.Button1.Visible.ToString()})
+        Assert.Equal({"", False, True}, {form.TextBox1.Text, form.Button2.Visible, form.Button1.Visible})
         Pick(form, NewFolder())
         Assert.Empty(form.ListBox1.Items)
         Assert.True(form.Button1.Visible)
