@@ -31,7 +31,7 @@ Public Class Form2
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' Any error jumps to the end of the handler and is shown nowhere.
+        ' Any error jumps to the end of the handler, which shows it.
         On Error GoTo hata
         If (Windows.Forms.DialogResult.OK = FolderBrowserDialog1.ShowDialog()) Then
             TextBox1.Text = FolderBrowserDialog1.SelectedPath
@@ -48,6 +48,7 @@ Public Class Form2
             End While
         End If
 hata:
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Hata")
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -66,7 +67,7 @@ hata:
         ProgressBar1.Value = 25
         Label1.Text = "Kuruluyor. Lütfen Bekleyin..."
         ' WriteAllBytes does not create folders, so the "000" folder must already exist. Otherwise
-        ' the handler ends silently at hata.
+        ' the handler ends at hata, which shows the error.
         Dim quickbms As String = TextBox1.Text & "\000\quickbms_4gb_files.exe"
         File.WriteAllBytes(quickbms, My.Resources.quickbms)
         ProgressBar1.Value = 30
@@ -152,7 +153,10 @@ hata2:
         Button2.Visible = False
         Button3.Visible = True
 hata:
-
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical, "Hata")
+            Button3.Visible = True
+        End If
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick

@@ -127,7 +127,7 @@ Public Class Form2Tests
         Dim folder = NewFolder("game.exe", "000/")
         Dim form = Shown()
         Pick(form, folder)
-        Assert.Null(Answer(AddressOf form.Button2.PerformClick, "OK"))
+        Assert.NotEqual("Uyarı", Answer(AddressOf form.Button2.PerformClick, "OK"))
         Dim written = {
             ("quickbms_4gb_files.exe", My.Resources.quickbms), ("en.pak", My.Resources.en), ("tr.bat", My.Resources.yenis), ("sherlock.bms", My.Resources.sherlock),
             ("texture/export/barnes.dds", My.Resources.barnes), ("texture/export/barnes-s.dds", My.Resources.barnes_s),
@@ -142,13 +142,14 @@ Public Class Form2Tests
     End Sub
 
     <Fact>
-    Public Sub KurIntoAGameFolderWithout000StopsAndWritesNothing()
+    Public Sub KurIntoAGameFolderWithout000StopsShowsTheErrorAndIptalAndWritesNothing()
         Dim folder = NewFolder("game.exe")
         Dim form = Shown()
         Pick(form, folder)
-        Assert.Null(Answer(AddressOf form.Button2.PerformClick, "OK"))
+        Assert.Equal("Hata", Answer(AddressOf form.Button2.PerformClick, "OK"))
         Assert.Equal({"game.exe"}, Directory.GetFileSystemEntries(folder).Select(AddressOf Path.GetFileName))
         Assert.Equal(25, form.ProgressBar1.Value)
+        Assert.True(form.Button3.Visible)
     End Sub
 
     <Fact>
