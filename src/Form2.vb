@@ -35,14 +35,14 @@ Public Class Form2
         On Error GoTo hata
         If (Windows.Forms.DialogResult.OK = FolderBrowserDialog1.ShowDialog()) Then
             TextBox1.Text = FolderBrowserDialog1.SelectedPath
-            Dim kő As Object = Dir(FolderBrowserDialog1.SelectedPath & "\\\*.*")
+            Dim dosyaAdi As String = Dir(FolderBrowserDialog1.SelectedPath & "\\\*.*")
             Button2.Visible = True
             TextBox1.Visible = True
             ' Dir() with no argument returns the next name, and an empty string ends the listing.
             ' On an empty folder the loop never runs, so Button1 stays visible.
-            While (kő <> "")
-                ListBox1.Items.Add(kő.ToString)
-                kő = Dir()
+            While (dosyaAdi <> "")
+                ListBox1.Items.Add(dosyaAdi)
+                dosyaAdi = Dir()
                 Label1.Text = "Lütfen Kur Butonuna basın!"
                 Button1.Visible = False
             End While
@@ -55,7 +55,7 @@ hata:
         On Error GoTo hata
         ' Install goes on only if "game.exe" is among the names listed. The match is exact and
         ' case-sensitive.
-        If ListBox1.Items.Contains("game.exe") = False Then GoTo hata2
+        If ListBox1.Items.Contains("game.exe") = False Then GoTo yanlisDizin
         ProgressBar1.Visible = True
         Button2.Visible = False
         Button3.Visible = False
@@ -91,10 +91,10 @@ hata:
         Else
 
         End If
-        Dim bypak As String = TextBox1.Text & "\000\en.pak"
-        File.WriteAllBytes(bypak, My.Resources.en)
-        Dim bEn As String = TextBox1.Text & "\000\tr.bat"
-        File.WriteAllBytes(bEn, My.Resources.yenis)
+        Dim bEn As String = TextBox1.Text & "\000\en.pak"
+        File.WriteAllBytes(bEn, My.Resources.en)
+        Dim bTr As String = TextBox1.Text & "\000\tr.bat"
+        File.WriteAllBytes(bTr, My.Resources.yenis)
         Dim bSherlock As String = TextBox1.Text & "\000\sherlock.bms"
         File.WriteAllBytes(bSherlock, My.Resources.sherlock)
         ProgressBar1.Value = 50
@@ -115,10 +115,10 @@ hata:
         File.WriteAllBytes(bnomera_n2, My.Resources.nomera_n2)
         Dim bnomera_s As String = TextBox1.Text & "\000\texture\export\nomera-s.dds"
         File.WriteAllBytes(bnomera_s, My.Resources.nomera_s)
-        Dim bui_items As String = TextBox1.Text & "\000\texture\ui\font1.png"
-        File.WriteAllBytes(bui_items, My.Resources.font1)
-        Dim bui_items2 As String = TextBox1.Text & "\000\texture\ui\ui_items.dds"
-        File.WriteAllBytes(bui_items2, My.Resources.ui_items)
+        Dim bfont1 As String = TextBox1.Text & "\000\texture\ui\font1.png"
+        File.WriteAllBytes(bfont1, My.Resources.font1)
+        Dim bui_items As String = TextBox1.Text & "\000\texture\ui\ui_items.dds"
+        File.WriteAllBytes(bui_items, My.Resources.ui_items)
         ProgressBar1.Value = 85
         Label1.Text = "Kuruluyor. Lütfen Bekleyin..."
         Dim dosya As String = TextBox1.Text & "\000\tr.bat"
@@ -146,7 +146,7 @@ hata:
         Label1.Text = "Kurulum Sonlandı..."
         Exit Sub
 ' Reached only when game.exe was not found.
-hata2:
+yanlisDizin:
         MsgBox("Lütfen Oyunun Kurulu Olduğu Dizini Seçin!", MsgBoxStyle.Exclamation, "Uyarı")
         Label1.Text = "Yanlış dizin!"
         TextBox1.Visible = False
