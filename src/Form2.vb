@@ -22,11 +22,9 @@ Public Class Form2
 
     Private Sub Form2_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseMove
         If IsDraggingForm Then
-            Dim myNewLocation As Point = New Point()
             ' The cursor's movement since the press is added to the form's position. Example:
             ' pressed at (10,10) and now at (15,12), so the form moves by (5,2).
-            myNewLocation = Me.Location + (e.Location - MousePos)
-            Me.Location = myNewLocation
+            Me.Location = Me.Location + (e.Location - MousePos)
         End If
     End Sub
 
@@ -121,7 +119,6 @@ hata:
         File.WriteAllBytes(bui_items, My.Resources.ui_items)
         ProgressBar1.Value = 85
         Label1.Text = "Kuruluyor. Lütfen Bekleyin..."
-        Dim dosya As String = TextBox1.Text & "\000\tr.bat"
         Dim prosesi As New ProcessStartInfo
         prosesi.FileName = TextBox1.Text & "\\000\\tr.bat" 'çalışacak dosyanın tam konumu
         prosesi.WorkingDirectory = TextBox1.Text & "\\000" 'prosesin çalışma dizini
