@@ -33,7 +33,7 @@ Public Class Form2
         On Error GoTo hata
         If (Windows.Forms.DialogResult.OK = FolderBrowserDialog1.ShowDialog()) Then
             TextBox1.Text = FolderBrowserDialog1.SelectedPath
-            Dim dosyaAdi As String = Dir(FolderBrowserDialog1.SelectedPath & "\\\*.*")
+            Dim dosyaAdi As String = Dir(FolderBrowserDialog1.SelectedPath & "\*.*")
             Button2.Visible = True
             TextBox1.Visible = True
             ' Dir() with no argument returns the next name, and an empty string ends the listing.
@@ -120,8 +120,8 @@ hata:
         ProgressBar1.Value = 85
         Label1.Text = "Kuruluyor. Lütfen Bekleyin..."
         Dim prosesi As New ProcessStartInfo
-        prosesi.FileName = TextBox1.Text & "\\000\\tr.bat" 'çalışacak dosyanın tam konumu
-        prosesi.WorkingDirectory = TextBox1.Text & "\\000" 'prosesin çalışma dizini
+        prosesi.FileName = TextBox1.Text & "\000\tr.bat" 'çalışacak dosyanın tam konumu
+        prosesi.WorkingDirectory = TextBox1.Text & "\000" 'prosesin çalışma dizini
         prosesi.CreateNoWindow = True 'prosesi pencereyede göstermemek için kullanılıyor
         prosesi.WindowStyle = ProcessWindowStyle.Hidden 'prosesin görünürlük halini düzenler (gizli, minimize, maximize)
         ' This blocks until the batch exits. The cleanup below must not start earlier, since the
@@ -132,10 +132,10 @@ hata:
         Label1.Text = "Kuruluyor. Lütfen Bekleyin..."
         ' Only the tool, script, bms file and texture tree are removed. en.pak stays in the game
         ' folder.
-        My.Computer.FileSystem.DeleteFile(TextBox1.Text & "\\000\\tr.bat")
-        My.Computer.FileSystem.DeleteFile(TextBox1.Text & "\\000\\quickbms_4gb_files.exe")
-        My.Computer.FileSystem.DeleteFile(TextBox1.Text & "\\000\\sherlock.bms")
-        My.Computer.FileSystem.DeleteDirectory(TextBox1.Text & "\\000\\texture", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+        My.Computer.FileSystem.DeleteFile(TextBox1.Text & "\000\tr.bat")
+        My.Computer.FileSystem.DeleteFile(TextBox1.Text & "\000\quickbms_4gb_files.exe")
+        My.Computer.FileSystem.DeleteFile(TextBox1.Text & "\000\sherlock.bms")
+        My.Computer.FileSystem.DeleteDirectory(TextBox1.Text & "\000\texture", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
         Button1.Visible = False
         Button4.Visible = True
         Label1.Text = "Kurulum Tamamlandı..."
