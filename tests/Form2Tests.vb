@@ -142,6 +142,18 @@ Public Class Form2Tests
     End Sub
 
     <Fact>
+    Public Sub KurRemovesAllButEnPakOnceTrBatHasRunAndShowsCikis()
+        ' A tr.bat that is already executable keeps its mode when Kur rewrites it, so Mono can start it.
+        Dim folder = NewFolder("game.exe", "000/tr.bat")
+        Process.Start("chmod", "+x " & Path.Combine(folder, "000", "tr.bat")).WaitForExit()
+        Dim form = Shown()
+        Pick(form, folder)
+        Assert.Null(Answer(AddressOf form.Button2.PerformClick, "OK"))
+        Assert.Equal({"en.pak"}, Directory.GetFileSystemEntries(Path.Combine(folder, "000")).Select(AddressOf Path.GetFileName))
+        Assert.Equal({"Kurulum Sonlandı...", 100, True}, {form.Label1.Text, form.ProgressBar1.Value, form.Button4.Visible})
+    End Sub
+
+    <Fact>
     Public Sub KurIntoAGameFolderWithout000StopsShowsTheErrorAndIptalAndWritesNothing()
         Dim folder = NewFolder("game.exe")
         Dim form = Shown()
